@@ -61,12 +61,13 @@ Partial Class LC_LCApplication
 
                 BindLcType()
                 BindCurrency()
+                GetAccountsByClientId()
                 Dim _accountList As DataSet = CType(Session("HelpDesk_AccountList"), DataSet)
                 Dim _hostAccountId As Integer = CType(_accountList.Tables(0).Rows(0)("HostAccountId"), Integer)
                 For Each row As DataRow In _accountList.Tables("Account").Rows
                     If CType(row("accountid"), Integer) = _hostAccountId Then
                         If (_accountList.Tables.Count > 0) Then
-                            uxAccountNumber.SelectedItem.Text = _accountList.Tables("Account").Rows(0)("AccountNumberWithHead")
+                            uxAccountNumber.SelectedItem.Text = row("AccountNumberWithHead")
                         End If
                     End If
                 Next
@@ -1374,7 +1375,8 @@ Partial Class LC_LCApplication
     End Sub
 
     Private Sub GetAccountsByClientId()
-
+        uxAccountNumber.DataSource = CType(Session("HelpDesk_AccountList"), DataSet).Tables("Account")
+        uxAccountNumber.DataBind()
     End Sub
 
 

@@ -9,6 +9,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class lcapplication_aspx
         Inherits Global.LC_LCApplication
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -1680,7 +1681,7 @@ Namespace ASP
             __w.Write(uxQuantity.ClientID)
             __w.Write("').value;" & vbCrLf & "                var convertedAmount = 0;" & vbCrLf & "                convertedAmount = parseFloat(amount) * parseFloat(noOfUnit);" & vbCrLf & "                document.getElementById('")
             __w.Write(uxAmount.ClientID)
-            __w.Write("').innerText = parseFloat(convertedAmount).toFixed(2);" & vbCrLf & vbCrLf & "            }" & vbCrLf & "            else {" & vbCrLf & "                document.getElementById('")
+            __w.Write("').value = parseFloat(convertedAmount).toFixed(2);" & vbCrLf & vbCrLf & "            }" & vbCrLf & "            else {" & vbCrLf & "                document.getElementById('")
             __w.Write(uxAmount.ClientID)
             Me.WriteUTF8ResourceString(__w, 34269, 374, True)
             parameterContainer.Controls(0).RenderControl(__w)
