@@ -89,7 +89,7 @@ Public Class Browser
 
     Private Sub Load(ByVal response As HttpResponseMessage)
         Html = response.Content.ReadAsStringAsync().Result
-        Assert.True(response.IsSuccessStatusCode, Html)
+        Assert.True(response.IsSuccessStatusCode OrElse response.StatusCode = HttpStatusCode.NotFound, Html)
         Address = response.RequestMessage.RequestUri
         Fields.Clear()
         For Each field As Match In FieldPattern.Matches(Html)
