@@ -16,6 +16,7 @@ Public Class Browser
 
     Public Sub New(ByVal userId As Integer, Optional ByVal customerId As Integer = 1, Optional ByVal query As String = "IsImport=1&MenuCaption=Import%20LC")
         _client = New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer()}) With {.BaseAddress = Site}
+        _client.DefaultRequestHeaders.UserAgent.ParseAdd("Mozilla/5.0 (X11; Linux x86_64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/156.0.0.0 Safari/537.36")
         Open(String.Format("SignIn.axd?UserId={0}&CustomerId={1}&{2}", userId, customerId, query))
     End Sub
 
