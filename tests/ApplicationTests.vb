@@ -4,7 +4,6 @@ Public Class ApplicationTests
     Public Sub OpenShowsTheApplicationAsSavedForUpdateAndDelete()
         Dim page As New Browser(1)
         Dim reference As String = NewReference()
-        Fill(page, reference)
         page.Set("uxUnitPrice", "15.25")
         page.Set("uxQuantity", "4")
         page.Set("uxDeliveryDate$uxDate", Day(10))
@@ -12,9 +11,7 @@ Public Class ApplicationTests
         page.Set("uxEXWChk", "on")
         page.Set("uxCIFChk", "on")
         page.Set("PartShipment", "uxPartshipmentNonPerm")
-        AddDocuments(page, "Commercial invoice", "Packing list")
-        page.Click("uxSave")
-        Dim id As Integer = CInt(Browser.Query("SELECT LCApplicationId FROM hd_lc_application WHERE LCReferenceNo = '" & reference & "'"))
+        Dim id As Integer = LCForm.Save(page, reference)
 
         page.Open("LCApplication.aspx?id=" & id & "&IsImport=1&MenuCaption=Import%20LC")
         Assert.Null(page.Message)
