@@ -87,6 +87,7 @@ Public Class ApplicationTests
     <Fact>
     Public Sub AuthoriseStoresThePassByAnotherUserOnly()
         Dim page As New Browser(1)
+        LCForm.Save(page, NewReference())
         Dim id As Integer = OpenSaved(page, "pass")
         Assert.Null(page.Element("uxSave"))
         Assert.Null(page.Element("uxUpdate"))

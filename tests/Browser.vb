@@ -1,6 +1,9 @@
 Imports System.Web
 Imports MySqlConnector
 
+' The tests share one site and one database: they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Drives the site as a browser without script does: follows redirects, keeps the session cookie,
 ' and posts the page's form back with the values a user would leave in it.
 Public Class Browser

@@ -1,8 +1,3 @@
-<CollectionDefinition("Alone", DisableParallelization:=True)>
-Public Class AloneCollection
-End Class
-
-<Collection("Alone")>
 Public Class HistoryFailureTests
 
     ' A history row that can't be stored is reported by the procedure, and the whole save is rolled back.

@@ -35,6 +35,7 @@ Public Class SearchTests
 
     <Fact>
     Public Sub AuthoriseMenuOpensTheListWithoutBack()
+        LCForm.Save(New Browser(1), NewReference())
         Dim page As New Browser(1, query:="IsImport=1&Source=pass&MenuCaption=Authorise%20LC")
         Assert.NotNull(page.Element("uxLCApplicationGrid"))
         Assert.Null(page.Element("uxBack"))
