@@ -36,6 +36,7 @@ Partial Class LC_LCApplication
             Dim _workingDateTable As DataSet
             Dim _requestClient As New MelleLio.WsHelpDesk.Proxy.RequestClient
             _workingDateTable = _requestClient.GetWorkingDate()
+            _requestClient.Close()
             If _workingDateTable.Tables.Count > 0 Then
                 If _workingDateTable.Tables(0).Rows.Count > 0 Then
 
@@ -289,7 +290,7 @@ Partial Class LC_LCApplication
             Exit Sub
         End If
 
-        If Not uxDispatchOn.Text.Equals(String.Empty) Then
+        If Not uxDispatchOn.Text.Equals(String.Empty) AndAlso Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDispatchOn.Text, Date) > CType(uxDeliveryDate.Text, Date) Then
 
                 MessageBox.Show("Dispatch On date should not be greater than the delivery date.")
@@ -567,7 +568,7 @@ Partial Class LC_LCApplication
             uxLCExpiryDate.Focus()
             Exit Sub
         End If
-        If Not uxDispatchOn.Text.Equals(String.Empty) Then
+        If Not uxDispatchOn.Text.Equals(String.Empty) AndAlso Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDispatchOn.Text, Date) > CType(uxDeliveryDate.Text, Date) Then
 
                 MessageBox.Show("Dispatch On date should not be greater than the delivery date.")
@@ -736,7 +737,7 @@ Partial Class LC_LCApplication
                     .ShipmentFrom = uxShipmentFrom.Text
                     .ShipmentTo = uxShipmentTo.Text
                     .LastShipmentDate = CType(uxLastShipmentDate.Text, Date)
-                    .NewShipmentPeriod = CType(uxNewShipmentPeriod.Text, Integer)
+                    .NewShipmentPeriod = If(String.IsNullOrEmpty(uxNewShipmentPeriod.Text), 0, CType(uxNewShipmentPeriod.Text, Integer))
                     .NewPlaceOfLoading = uxNewPlaceofLoading.Text
                     .NewPlaceOfDischarge = uxNewPlaceofDischarge.Text
                     .PrincipleAccountNo = uxPrincipleAccountNo.Text
@@ -975,7 +976,7 @@ Partial Class LC_LCApplication
 
         Try
 
-            If (Me.ViewState("Index") IsNot Nothing) Then
+            If (Me.ViewState("EnclosureIndex") IsNot Nothing) Then
                 UpdateEnclosureDocRow(uxEnclosureDoc.Text, ViewState("dtTempEnclosureDoc"))
             Else
                 AddEnclosureDocRow(uxEnclosureDoc.Text, ViewState("dtTempEnclosureDoc"))
@@ -986,7 +987,7 @@ Partial Class LC_LCApplication
                 uxEnclosureDocGrid.DataBind()
 
             End If
-            If ViewState("Index") IsNot Nothing Then uxEnclosureDocGrid.SelectedRow.Style.Add("Font-weight", "Regular")
+            If ViewState("EnclosureIndex") IsNot Nothing Then uxEnclosureDocGrid.SelectedRow.Style.Add("Font-weight", "Regular")
 
             EnclosureDocClear()
 
@@ -1050,7 +1051,7 @@ Partial Class LC_LCApplication
         Try
             With uxEnclosureDocGrid.Rows(uxEnclosureDocGrid.SelectedIndex)
                 uxEnclosureDoc.Text = .Cells(2).Text
-                ViewState.Add("Index", uxEnclosureDocGrid.SelectedIndex)
+                ViewState.Add("EnclosureIndex", uxEnclosureDocGrid.SelectedIndex)
                 uxEnclosureAdd.Text = "Update"
                 uxEnclosureDoc.Focus()
             End With
@@ -1104,7 +1105,7 @@ Partial Class LC_LCApplication
         PageHelper.ResetControls(eControlState.None, uxEnclosureDoc)
 
         uxEnclosureAdd.Text = "Add"
-        ViewState.Remove("Index")
+        ViewState.Remove("EnclosureIndex")
         uxEnclosureDoc.Focus()
 
         For Each r As GridViewRow In uxEnclosureDocGrid.Rows
@@ -1458,7 +1459,7 @@ Partial Class LC_LCApplication
     End Sub
     Private Sub UpdateEnclosureDocRow(ByVal enclosureDoc As String, ByVal dtTemp As DataTable)
         With dtTemp
-            .Rows(Integer.Parse(ViewState("Index")))("EnclosureDoc") = enclosureDoc
+            .Rows(Integer.Parse(ViewState("EnclosureIndex")))("EnclosureDoc") = enclosureDoc
         End With
         dtTemp.AcceptChanges()
         ViewState("dtTempEnclosureDoc") = dtTemp
@@ -1503,7 +1504,7 @@ Partial Class LC_LCApplication
                 MessageBox.Show("LcType Is not configured.")
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 
@@ -1524,7 +1525,7 @@ Partial Class LC_LCApplication
             End If
             _requestClient.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -1569,7 +1570,7 @@ Partial Class LC_LCApplication
     Private Sub SaveBeneficiary(ByVal BeneficiaryBranchName As String, ByVal BeneficiaryAccountNo As String, ByVal lcApplicationId As Integer, ByVal transaction As System.Data.Common.DbTransaction)
         Dim _dac As New AdDataAccessOptions
         Dim _sql As New StringBuilder
-        _sql.AppendFormat(String.Format("UPDATE hd_lc_application SET BeneficiaryBranchName='{0}' , BeneficiaryAccountNo='{1}' WHERE LCApplicationId={2}", If(BeneficiaryBranchName, String.Empty).Replace("'", "''"), If(BeneficiaryAccountNo, String.Empty).Replace("'", "''"), lcApplicationId))
+        _sql.Append(String.Format("UPDATE hd_lc_application SET BeneficiaryBranchName='{0}' , BeneficiaryAccountNo='{1}' WHERE LCApplicationId={2}", If(BeneficiaryBranchName, String.Empty).Replace("'", "''"), If(BeneficiaryAccountNo, String.Empty).Replace("'", "''"), lcApplicationId))
 
         With _dac
             .Query = _sql.ToString()

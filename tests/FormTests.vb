@@ -42,6 +42,17 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub EnclosureAddedWhileAPaymentDocumentIsSelectedIsAdded()
+        Dim page As New Browser(1)
+        AddDocuments(page, "Invoice", "Packing list")
+        page.GridCommand("uxPayDocGrid", "Select$0")
+        page.Set("uxEnclosureDoc", "Insurance policy")
+        page.Click("uxEnclosureAdd")
+        Assert.Matches(">Packing list<[\s\S]*>Insurance policy<", page.Element("uxEnclosureDocGrid"))
+        Assert.Contains("value=""Update""", page.Element("uxPayDocAdd"))
+    End Sub
+
+    <Fact>
     Public Sub PeriodsSetTheirDatesAndTheValidityDateIsChecked()
         Dim page As New Browser(1)
         page.Change("uxLCPeriod", "45")
@@ -67,6 +78,8 @@ Public Class FormTests
             Assert.Contains(message, summary)
         Next
         Assert.Contains("ValidatorOnSubmit", page.Html)
+        ' an empty fee account number is refused
+        Assert.Contains("uxvFeeAccountNo.initialvalue = """";", page.Html)
     End Sub
 
     <Fact>

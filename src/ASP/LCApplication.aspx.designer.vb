@@ -858,7 +858,7 @@ Namespace ASP
             ctrl.ControlToValidate = "uxFeeAccountNo"
             ctrl.Display = ValidatorDisplay.None
             ctrl.ErrorMessage = "Enter Fee Account No.."
-            ctrl.InitialValue = "0"
+            ctrl.InitialValue = ""
             Return ctrl
         End Function
 
