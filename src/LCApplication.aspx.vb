@@ -299,21 +299,21 @@ Partial Class LC_LCApplication
             End If
 
         End If
-        If Not Convert.ToString(uxDeliveryDate.Text).Equals(String.Empty) Then
+        If Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDeliveryDate.Text, Date) < _workingDate Then
                 MessageBox.Show("Delivery date must be greater than the working date.")
                 uxDeliveryDate.Focus()
                 Exit Sub
             End If
         End If
-        If Not Convert.ToString(uxDeliveryDate.Text).Equals(String.Empty) Then
+        If Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDeliveryDate.Text, Date) > CType(uxLCExpiryDate.Text, Date) Then
                 MessageBox.Show("Delivery date should not greater than expiry date.")
                 uxDeliveryDate.Focus()
                 Exit Sub
             End If
         End If
-        If Not Convert.ToString(uxDispatchOn.Text).Equals(String.Empty) Then
+        If Not uxDispatchOn.Text.Equals(String.Empty) Then
             If CType(uxDispatchOn.Text, Date) < _workingDate Then
                 MessageBox.Show("Dispatch on date must be greater than the working date.")
                 uxDispatchOn.Focus()
@@ -449,7 +449,7 @@ Partial Class LC_LCApplication
                 UnitPrice, Quantity, CDate(uxLCExpiryDate.Text), Integer.Parse(uxLCPeriod.Text), DeliveryDate, uxDispatchFor.Text.Trim, DispatchOn, uxConsignee.Text.Trim, _
                 uxUltimateConsignee.Text.Trim, ConfirmationCharges, uxRemarks.Text.Trim, SessionHelper.User.UserId, Date.Now, CInt(uxLCType.SelectedValue), uxPlaceofExpiry.Text.Trim, uxLCDescription.Text.Trim, _
                 ccyCode, uxShipmentFrom.Text.Trim, uxShipmentTo.Text.Trim, CDate(uxLastShipmentDate.Text), newShipmentTime, uxNewPlaceofLoading.Text.Trim, uxNewPlaceofDischarge.Text.Trim, _
-                uxPrincipleAccountNo.Text.Trim, uxFeeAccountNo.Text.Trim, CType(IsImport, Integer), uxGoods.Text.Trim, uxBeneficiaryBankAddress.Text.Trim, uxBeneficiaryBankName.Text.Trim, isPartShipment, isTranshipment, shipmentTerm.ToString(), trn)
+                uxPrincipleAccountNo.Text.Trim, uxFeeAccountNo.Text.Trim, IsImport, uxGoods.Text.Trim, uxBeneficiaryBankAddress.Text.Trim, uxBeneficiaryBankName.Text.Trim, isPartShipment, isTranshipment, shipmentTerm.ToString(), trn)
                 SaveBeneficiary(uxBeneficiaryBranchName.Text.Trim, uxBeneficiaryAccountNo.Text.Trim, lcAppId, trn)
                 LCAccountInfoBLLC.SaveLCAccountInfo(lcAppId, CType(Session("HelpDesk_AccountId"), Integer), SessionHelper.User.UserId, trn)
                 For Each gvr As GridViewRow In uxPayDocGrid.Rows
@@ -577,7 +577,7 @@ Partial Class LC_LCApplication
             End If
 
         End If
-        If Not Convert.ToString(uxDeliveryDate.Text).Equals(String.Empty) Then
+        If Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDeliveryDate.Text, Date) < _workingDate Then
                 MessageBox.Show("Delivery date must be greater than the working date.")
                 uxDeliveryDate.Focus()
@@ -585,14 +585,14 @@ Partial Class LC_LCApplication
             End If
         End If
 
-        If Not Convert.ToString(uxDeliveryDate.Text).Equals(String.Empty) Then
+        If Not uxDeliveryDate.Text.Equals(String.Empty) Then
             If CType(uxDeliveryDate.Text, Date) > CType(uxLCExpiryDate.Text, Date) Then
                 MessageBox.Show("Delivery date should not greater than expiry date.")
                 uxDeliveryDate.Focus()
                 Exit Sub
             End If
         End If
-        If Not Convert.ToString(uxDispatchOn.Text).Equals(String.Empty) Then
+        If Not uxDispatchOn.Text.Equals(String.Empty) Then
             If CType(uxDispatchOn.Text, Date) < _workingDate Then
                 MessageBox.Show("Dispatch on date must be greater than the working date.")
                 uxDispatchOn.Focus()
@@ -710,12 +710,12 @@ Partial Class LC_LCApplication
                     .Quantity = Quantity
                     .LCExpiryDate = CType(uxLCExpiryDate.Text, Date?)
                     .LCPeriod = CType(uxLCPeriod.Text, Integer)
-                    If Not Convert.ToString(uxDeliveryDate.Text).Equals(String.Empty) Then
+                    If Not uxDeliveryDate.Text.Equals(String.Empty) Then
                         .DeliveryDate = CType(uxDeliveryDate.Text, Date)
 
                     End If
                     .DispatchFor = uxDispatchFor.Text
-                    If Not Convert.ToString(uxDispatchOn.Text).Equals(String.Empty) Then
+                    If Not uxDispatchOn.Text.Equals(String.Empty) Then
                         .DispatchOn = CType(uxDispatchOn.Text, Date)
 
                     End If
@@ -1067,7 +1067,7 @@ Partial Class LC_LCApplication
     Protected Sub uxLCExpiryDate_DateSelected() Handles uxLCExpiryDate.DateSelected
         Try
 
-            If (Not Convert.ToString(uxLCExpiryDate.Text).Equals(String.Empty)) Then
+            If (Not uxLCExpiryDate.Text.Equals(String.Empty)) Then
                 If CType(uxLCExpiryDate.Text, Date) <= _workingDate Then
                     MessageBox.Show("Letter of credit validity date must be greater than the working date.")
                     uxLCExpiryDate.Focus()
