@@ -113,11 +113,9 @@ Partial Class LC_LCApplication
         End Try
     End Sub
     Private Sub InitialiseDataTable()
-        dtTempPayDoc = New DataTable
         dtTempPayDoc = PayDocDataTable()
         ViewState.Add("dtTempPayDoc", dtTempPayDoc)
 
-        dtTempEnclosureDoc = New DataTable
         dtTempEnclosureDoc = EnclosureDocDataTable()
         ViewState.Add("dtTempEnclosureDoc", dtTempEnclosureDoc)
 
@@ -872,7 +870,6 @@ Partial Class LC_LCApplication
             Try
 
                 Dim _options As AdDataAccessOptions
-                _options = New AdDataAccessOptions()
                 _options = New AdDataAccessOptions
                 _options.Transaction = trn
                 _options.Query = String.Format("Delete from hd_lc_history where LCApplicationId =  {0}", CInt(Request("id")))
@@ -1192,18 +1189,15 @@ Partial Class LC_LCApplication
                 uxBeneficiaryName.Text = .BeneficiaryName
                 uxBenAddrLine1.Text = .BeneficiaryAddrLine1
                 uxBenAddrLine2.Text = .BeneficiaryAddrLine2
-                uxAmount.Text = .Amount.ToString
                 uxAmount.Text = Decimal.Parse(Val(.Amount).ToString("##.#0"))
                 uxSpecification.Text = .Specification
                 If (.UnitPrice.HasValue) Then
-                    uxUnitPrice.Text = CType(.UnitPrice, Decimal)
                     uxUnitPrice.Text = Decimal.Parse(Val(.UnitPrice).ToString("##.#0"))
                 End If
                 If (.Quantity.HasValue) Then
                     uxQuantity.Text = CType(.Quantity, Integer)
                 End If
                 uxLCExpiryDate.Text = CType(.LCExpiryDate, Date)
-                uxLCPeriod.Text = CType(.LCPeriod, Integer)
                 If (.DeliveryDate.HasValue) Then
 
                     uxDeliveryDate.Text = CType(.DeliveryDate, Date)
@@ -1220,7 +1214,6 @@ Partial Class LC_LCApplication
                 uxConsignee.Text = .Consignee
                 uxUltimateConsignee.Text = .UltimateConsignee
                 If (.ConfirmationCharges.HasValue) Then
-                    uxConfirmationCharges.Text = CType(.ConfirmationCharges, Decimal)
                     uxConfirmationCharges.Text = Decimal.Parse(Val(.ConfirmationCharges).ToString("##.#0"))
                 End If
                 uxRemarks.Text = .Remarks
@@ -1383,10 +1376,8 @@ Partial Class LC_LCApplication
 
     Private Function PayDocDataTable() As DataTable
         Dim dt As New DataTable
-        Dim dcChkCol, dcAmount, dcDocument As DataColumn
+        Dim dcDocument As DataColumn
 
-        dcChkCol = New DataColumn
-        dcAmount = New DataColumn
         dcDocument = New DataColumn
 
 
@@ -1431,10 +1422,8 @@ Partial Class LC_LCApplication
 
     Private Function EnclosureDocDataTable() As DataTable
         Dim dt As New DataTable
-        Dim dcChkCol, dcAmount, dcDocument As DataColumn
+        Dim dcDocument As DataColumn
 
-        dcChkCol = New DataColumn
-        dcAmount = New DataColumn
         dcDocument = New DataColumn
 
 
