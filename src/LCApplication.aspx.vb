@@ -911,12 +911,12 @@ Partial Class LC_LCApplication
     End Sub
     Protected Sub uxPass_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uxPass.Click
 
-        Dim accountId As Integer
+        Dim enteredBy As Integer
         _lcApplication = New LCApplicationBLLC
         Try
             If (Not Me.ViewState("UserId") Is Nothing) Then
-                accountId = Integer.Parse(ViewState("UserId"))
-                If (accountId = SessionHelper.User.UserId) Then
+                enteredBy = Integer.Parse(ViewState("UserId"))
+                If (enteredBy = SessionHelper.User.UserId) Then
                     MessageBox.Show("Self authorization is not allowed.")
                     Exit Try
                 End If
